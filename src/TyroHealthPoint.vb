@@ -75,6 +75,7 @@ Public Class TyroHealthPoint
 
     Private _familyNumber As String
     Private _healthPointTransaction As Domain.ITransaction
+    Private _claimResult As ITransactionResult
 
     Private _uOW As Xpo.UnitOfWork
     Private _invoice As GeneralLedger
@@ -120,6 +121,7 @@ Public Class TyroHealthPoint
         Dim amount As Integer = CDec(_invoice.InvoiceGrandTotal * 100)
 
         transactionResult = AdapterHealthPoint.ClaimMidTid(MID, TID, _invoice.GetHealthFundProvider.ProviderNumber, serviceType, _invoice.InvoicesItems.Count, amount, payloadRequest)
+        _claimResult = transactionResult
 
         Dim err As IError = transactionResult.GetError
         If err Is Nothing Then
@@ -559,7 +561,7 @@ Public Class TyroHealthPoint
     End Function
 
     Public Function ClaimResponce() As Domain.ITransactionResult
-        Return Nothing
+        Return _claimResult
     End Function
 
     ''' <summary>
