@@ -72,7 +72,6 @@ Namespace Tyro.Integ
                 list = Journal.FindAll(Function(j) j.Tid = tid AndAlso j.TransactionDateTime.StartsWith(day) AndAlso (Paid(j) OrElse Not payments))
             End SyncLock
             Dim claimed = list.Sum(Function(j) j.ClaimCents), benefits = list.Sum(AddressOf Benefit)
-            If list.Count > 255 OrElse (payments AndAlso Math.Max(claimed, benefits) > UShort.MaxValue) Then Return New Outcome("Too much for one report (at most 255 entries and 65535 cents).")
             If payments Then
                 Return New Outcome(Nothing, Nothing, (
                     <payments-reconciliation-response>
