@@ -23,7 +23,7 @@ Namespace Tyro.Integ
                         Fail(t, "HP01", "The item count " & claimItemCount & " does not match the " & items.Count & " claim items.")
                     ElseIf items.Sum(AddressOf Cents) <> totalCents Then
                         Fail(t, "HP02", "The total " & totalCents & " does not match the claim items.")
-                    ElseIf Not Confirm(t, "Confirm claim?") OrElse outcome = "CANCELLED" Then
+                    ElseIf Not Confirm(t) OrElse outcome = "CANCELLED" Then
                         t.Result = "CANCELLED"
                     ElseIf outcome = "ERROR" Then
                         Fail(t, "HP09", "Terminal error.")
@@ -37,7 +37,7 @@ Namespace Tyro.Integ
             Return Run(mid, tid, providerId, serviceType,
                 Sub(t)
                     Dim claim = Journal.Find(Function(j) j.TransactionID = transactionId AndAlso Paid(j))
-                    If Not Confirm(t, "Confirm cancel?") Then
+                    If Not Confirm(t) Then
                         t.Result = "CANCELLED"
                     ElseIf claim Is Nothing Then
                         t.Result = "DECLINED"

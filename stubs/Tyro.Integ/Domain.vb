@@ -42,11 +42,9 @@ Namespace Tyro.Integ.Domain
     End Interface
 
     Public Class Question
-        Friend ReadOnly Text As String
         Private ReadOnly _answers As String()
 
-        Friend Sub New(text As String, answers As String())
-            Me.Text = text
+        Friend Sub New(answers As String())
             _answers = answers
         End Sub
 

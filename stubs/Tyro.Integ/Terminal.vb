@@ -145,8 +145,8 @@ Namespace Tyro.Integ
         End Function
 
         ' Asks through every headless adapter. Unanswered, the transaction goes on.
-        Friend Function Confirm(t As Transaction, text As String) As Boolean
-            _asked = New Question(text, {"YES", "NO"})
+        Friend Function Confirm(t As Transaction) As Boolean
+            _asked = New Question({"YES", "NO"})
             _answer = Nothing
             t.Question = _asked
             For Each adapter In Listeners.ToArray()
