@@ -396,7 +396,6 @@ Partial Class TyroClaimDetails
         '
         'btnLodgeClaim
         '
-        Me.btnLodgeClaim.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.btnLodgeClaim.Location = New System.Drawing.Point(411, 483)
         Me.btnLodgeClaim.Name = "btnLodgeClaim"
         Me.btnLodgeClaim.Size = New System.Drawing.Size(167, 22)

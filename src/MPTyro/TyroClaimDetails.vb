@@ -30,8 +30,8 @@ Public Class TyroClaimDetails
 
 #Region "Events"
     ''' <summary>
-    ''' The designer gives this button DialogResult OK. The handler therefore sets DialogResult on
-    ''' every path to decide whether the dialog really closes.
+    ''' The button has no DialogResult of its own: the handler sets DialogResult on every path to
+    ''' decide whether the dialog really closes.
     ''' </summary>
     Private Sub btnLodgeClaim_Click(sender As Object, e As EventArgs) Handles btnLodgeClaim.Click
         ' The typed family number is stored on the client before validation, so ValidateFields

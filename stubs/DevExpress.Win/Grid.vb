@@ -41,13 +41,35 @@ Namespace DevExpress.XtraGrid
             If view Is Nothing Then Return
             Dim cols = view.Columns.Where(Function(c) c.Visible AndAlso c.VisibleIndex >= 0).OrderBy(Function(c) c.VisibleIndex).ToList()
             For Each c In cols
-                Columns.Add(New DataGridViewTextBoxColumn With {.HeaderText = c.Caption, .Width = c.Width, .SortMode = DataGridViewColumnSortMode.NotSortable})
+                Columns.Add(New DataGridViewTextBoxColumn With {.HeaderText = c.Caption, .Width = c.Width, .SortMode = DataGridViewColumnSortMode.NotSortable, .Tag = c})
             Next
             If _dataSource Is Nothing Then Return
             Dim sorted = CType(_dataSource, IEnumerable).Cast(Of Object)().OrderBy(Function(r) r, Comparer(Of Object).Create(Function(a, b) Compare(view, a, b)))
             For Each r In sorted
-                Rows.Add(cols.Select(Function(c) CObj(c.GetDisplayText(r))).ToArray())
+                Rows(Rows.Add()).Tag = r
             Next
+            ShowCurrentValues(Me, EventArgs.Empty)
+        End Sub
+
+        ' Like the real grid, which follows its rows' objects, the cells show the rows' current values:
+        ' those that changed are shown anew whenever the program is idle.
+        Private Sub ShowCurrentValues(sender As Object, e As EventArgs)
+            For Each row As DataGridViewRow In Rows
+                For Each cell As DataGridViewCell In row.Cells
+                    Dim text = CType(cell.OwningColumn.Tag, GridColumn).GetDisplayText(row.Tag)
+                    If Not Equals(cell.Value, text) Then cell.Value = text
+                Next
+            Next
+        End Sub
+
+        Protected Overrides Sub OnHandleCreated(e As EventArgs)
+            MyBase.OnHandleCreated(e)
+            AddHandler Application.Idle, AddressOf ShowCurrentValues
+        End Sub
+
+        Protected Overrides Sub OnHandleDestroyed(e As EventArgs)
+            RemoveHandler Application.Idle, AddressOf ShowCurrentValues
+            MyBase.OnHandleDestroyed(e)
         End Sub
 
         Private Shared Function Compare(view As Views.Grid.GridView, a As Object, b As Object) As Integer
