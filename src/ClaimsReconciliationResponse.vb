@@ -109,7 +109,7 @@ Public Class claimsreconciliationresponseClaim
 
     Private totalclaimamountField As Decimal
 
-    Private privatehealthfundtotalbenefitamountField As UInt32
+    Private privatehealthfundtotalbenefitamountField As Decimal
 
     Private privatehealthfundresponsecodeField As String
 
@@ -209,14 +209,13 @@ Public Class claimsreconciliationresponseClaim
     End Property
 
     <XmlElementAttribute("private-health-fund-total-benefit-amount")> _
-    Public Property privatehealthfundtotalbenefitamount() As UInt32
+    Public Property privatehealthfundtotalbenefitamount() As Decimal
         Get
             Return Me.privatehealthfundtotalbenefitamountField
         End Get
-        Set(value As UInt32)
-            ' The division yields a Double, and CUInt rounds half to even and drops the fraction.
-            ' For example, 12345 gives 123, 12350 gives 124 and 12250 gives 122.
-            Me.privatehealthfundtotalbenefitamountField = CUInt(value / 100)
+        Set(value As Decimal)
+            ' Kept as Decimal like the claim amount, so 12345 is stored as 123.45.
+            Me.privatehealthfundtotalbenefitamountField = System.Decimal.Divide(value, New Decimal(100))
         End Set
     End Property
 
@@ -263,10 +262,7 @@ End Class
 <SerializableAttribute(), DesignerCategoryAttribute("code"), XmlTypeAttribute(AnonymousType:=True)> _
 Public Class claimsreconciliationresponseCheck
 
-    ''' <summary>
-    ''' This is a Byte, so a count above 255 fails deserialization.
-    ''' </summary>
-    Private totalnumberclaimsField As Byte
+    Private totalnumberclaimsField As UInt32
 
     ''' <summary>
     ''' Unlike the per-claim amounts, these sums are stored unscaled. Multiply the per-claim totals
@@ -277,11 +273,11 @@ Public Class claimsreconciliationresponseCheck
     Private sumclaimamountField As UInt32
 
     <XmlElementAttribute("total-number-claims")> _
-    Public Property totalnumberclaims() As Byte
+    Public Property totalnumberclaims() As UInt32
         Get
             Return Me.totalnumberclaimsField
         End Get
-        Set(value As Byte)
+        Set(value As UInt32)
             Me.totalnumberclaimsField = value
         End Set
     End Property

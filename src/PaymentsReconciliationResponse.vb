@@ -102,36 +102,27 @@ Public Class paymentsreconciliationresponsePayment
 
     Private privatehealthfundidField As String
 
-    ''' <summary>
-    ''' This is a Byte here but an Integer in the claims reply, so a ref-tag above 255 fails only in
-    ''' this reply.
-    ''' </summary>
-    Private reftagField As Byte
+    Private reftagField As Integer
+
+    Private totalclaimamountField As UInt32
+
+    Private privatehealthfundtotalbenefitamountField As UInt32
 
     ''' <summary>
-    ''' UShort amounts cap at 65535, and a larger value fails deserialization of the whole reply.
+    ''' This code is kept as text, as in the claims reply, so its leading zeros stay.
     ''' </summary>
-    Private totalclaimamountField As UShort
+    Private privatehealthfundresponsecodeField As String
 
-    Private privatehealthfundtotalbenefitamountField As UShort
-
-    ''' <summary>
-    ''' This is parsed as a number here, while the claims reply keeps this code as text. A
-    ''' non-numeric code fails here, and leading zeros are not kept.
-    ''' </summary>
-    Private privatehealthfundresponsecodeField As Byte
-
-    Private paymentamountField As UShort
+    Private paymentamountField As UInt32
 
     Private textField As String
 
     ''' <summary>
-    ''' The BSB and account number are stored as numbers, so leading zeros in the received text are
-    ''' not kept. Writing them out gives fewer digits than were read.
+    ''' The BSB and account number are kept as text, so their leading zeros stay.
     ''' </summary>
-    Private bsbField As UInt32
+    Private bsbField As String
 
-    Private accountnumberField As UInt32
+    Private accountnumberField As String
 
     Private paymentreferenceField As String
 
@@ -196,51 +187,51 @@ Public Class paymentsreconciliationresponsePayment
     End Property
 
     <XmlElementAttribute("ref-tag")> _
-    Public Property reftag() As Byte
+    Public Property reftag() As Integer
         Get
             Return Me.reftagField
         End Get
-        Set(value As Byte)
+        Set(value As Integer)
             Me.reftagField = value
         End Set
     End Property
 
     <XmlElementAttribute("total-claim-amount")> _
-    Public Property totalclaimamount() As UShort
+    Public Property totalclaimamount() As UInt32
         Get
             Return Me.totalclaimamountField
         End Get
-        Set(value As UShort)
+        Set(value As UInt32)
             Me.totalclaimamountField = value
         End Set
     End Property
 
     <XmlElementAttribute("private-health-fund-total-benefit-amount")> _
-    Public Property privatehealthfundtotalbenefitamount() As UShort
+    Public Property privatehealthfundtotalbenefitamount() As UInt32
         Get
             Return Me.privatehealthfundtotalbenefitamountField
         End Get
-        Set(value As UShort)
+        Set(value As UInt32)
             Me.privatehealthfundtotalbenefitamountField = value
         End Set
     End Property
 
     <XmlElementAttribute("private-health-fund-response-code")> _
-    Public Property privatehealthfundresponsecode() As Byte
+    Public Property privatehealthfundresponsecode() As String
         Get
             Return Me.privatehealthfundresponsecodeField
         End Get
-        Set(value As Byte)
+        Set(value As String)
             Me.privatehealthfundresponsecodeField = value
         End Set
     End Property
 
     <XmlElementAttribute("payment-amount")> _
-    Public Property paymentamount() As UShort
+    Public Property paymentamount() As UInt32
         Get
             Return Me.paymentamountField
         End Get
-        Set(value As UShort)
+        Set(value As UInt32)
             Me.paymentamountField = value
         End Set
     End Property
@@ -254,21 +245,21 @@ Public Class paymentsreconciliationresponsePayment
         End Set
     End Property
 
-    Public Property bsb() As UInt32
+    Public Property bsb() As String
         Get
             Return Me.bsbField
         End Get
-        Set(value As UInt32)
+        Set(value As String)
             Me.bsbField = value
         End Set
     End Property
 
     <XmlElementAttribute("account-number")> _
-    Public Property accountnumber() As UInt32
+    Public Property accountnumber() As String
         Get
             Return Me.accountnumberField
         End Get
-        Set(value As UInt32)
+        Set(value As String)
             Me.accountnumberField = value
         End Set
     End Property
@@ -287,44 +278,38 @@ End Class
 <SerializableAttribute(), DesignerCategoryAttribute("code"), XmlTypeAttribute(AnonymousType:=True)> _
 Public Class paymentsreconciliationresponseCheck
 
-    ''' <summary>
-    ''' This is a Byte, so more than 255 payments fails deserialization.
-    ''' </summary>
-    Private totalnumberpaymentsField As Byte
+    Private totalnumberpaymentsField As UInt32
 
-    ''' <summary>
-    ''' These sums share the UShort limit of 65535 with the per-payment amounts.
-    ''' </summary>
-    Private sumpaymentamountField As UShort
+    Private sumpaymentamountField As UInt32
 
-    Private sumclaimamountField As UShort
+    Private sumclaimamountField As UInt32
 
     <XmlElementAttribute("total-number-payments")> _
-    Public Property totalnumberpayments() As Byte
+    Public Property totalnumberpayments() As UInt32
         Get
             Return Me.totalnumberpaymentsField
         End Get
-        Set(value As Byte)
+        Set(value As UInt32)
             Me.totalnumberpaymentsField = value
         End Set
     End Property
 
     <XmlElementAttribute("sum-payment-amount")> _
-    Public Property sumpaymentamount() As UShort
+    Public Property sumpaymentamount() As UInt32
         Get
             Return Me.sumpaymentamountField
         End Get
-        Set(value As UShort)
+        Set(value As UInt32)
             Me.sumpaymentamountField = value
         End Set
     End Property
 
     <XmlElementAttribute("sum-claim-amount")> _
-    Public Property sumclaimamount() As UShort
+    Public Property sumclaimamount() As UInt32
         Get
             Return Me.sumclaimamountField
         End Get
-        Set(value As UShort)
+        Set(value As UInt32)
             Me.sumclaimamountField = value
         End Set
     End Property

@@ -475,9 +475,8 @@ Public Class TyroHealthPoint
         Dim Result As New Text.StringBuilder("")
         Dim transactionResult As ITransactionResult = Nothing
 
-        ' The optional hfClaim is replaced by the invoice's first claim whenever the invoice has
-        ' one.
-        If invoice.HealthFundClaims.Count > 0 Then
+        ' Without an hfClaim, the invoice's first claim is cancelled.
+        If hfClaim Is Nothing AndAlso invoice.HealthFundClaims.Count > 0 Then
             hfClaim = invoice.HealthFundClaims(0)
         End If
 
@@ -531,7 +530,7 @@ Public Class TyroHealthPoint
                                 pay.GLGUID.InvoiceStatus = InvoiceStatuses.Cancelled
                                 pay.AmountPaid = 0
                                 pay.GLGUID.GLAmount = 0
-                                pay.GLGUID.GLHistory = TransactionHistoryFormatter.TransactionEdited(invoice.GLHistory, PermissionsManager.CurrentUser.UserFirstLastName, "", "Payment removed as HealthPoint Claim (" & claim.TransactionID & ") Cancelled by user.")
+                                pay.GLGUID.GLHistory = TransactionHistoryFormatter.TransactionEdited(pay.GLGUID.GLHistory, PermissionsManager.CurrentUser.UserFirstLastName, "", "Payment removed as HealthPoint Claim (" & claim.TransactionID & ") Cancelled by user.")
                             End If
                         Next
 
@@ -722,6 +721,7 @@ Public Class TyroHealthPoint
                 apptDate = ii.Appointment.AppointmentDate
             End If
         Next
+        unitOfWork.Dispose()
 
         If apptDate = Nothing Then apptDate = _invoice.GLTransactionDateTime
 
@@ -821,13 +821,14 @@ Public Class TyroHealthPoint
     ''' </summary>
     Public Shared Function ProcessClaim(ByVal MID As String, ByVal TID As String, ByRef Invoice As GeneralLedger, ByRef resultMessage As String, ByVal isView As Boolean) As Integer
 
-        Dim result As MPTyro.TyroClaimDetails = New MPTyro.TyroClaimDetails(MID, TID, Invoice, isView)
+        Using result As MPTyro.TyroClaimDetails = New MPTyro.TyroClaimDetails(MID, TID, Invoice, isView)
 
-        If result.ShowDialog = System.Windows.Forms.DialogResult.OK Then
-            Return 0
-        Else
-            Return 9999
-        End If
+            If result.ShowDialog = System.Windows.Forms.DialogResult.OK Then
+                Return 0
+            Else
+                Return 9999
+            End If
+        End Using
 
     End Function
 

@@ -103,6 +103,13 @@ Public Class TyroHealthPointTests
         Assert.Empty(New XPCollection(Of HealthFundClaims)(Uow))
         Assert.Equal(InvoiceStatuses.NotSent, Invoice.InvoiceStatus)
         Assert.Equal("CANCELLED", HealthPoint.GetClaimsReconciliationReport(MID, TID, Today.ToString("yyyyMMdd")).claim.Single().status)
+
+        ' A quote on an invoice that has an earlier claim cancels its own claim, not the earlier one.
+        Invoice.GLTransactionTypeID = 2
+        HealthPoint.SendClaim(MID, TID, "1")
+        Invoice.GLTransactionTypeID = 5
+        Assert.Equal("", HealthPoint.SendClaim(MID, TID, "1"))
+        Assert.Equal({"CANCELLED", "APPROVED", "CANCELLED"}, HealthPoint.GetClaimsReconciliationReport(MID, TID, Today.ToString("yyyyMMdd")).claim.Select(Function(c) c.status))
     End Sub
 
     <Fact>
@@ -119,6 +126,8 @@ Public Class TyroHealthPointTests
         Assert.Equal({0D, 0D}, {Payment.AmountPaid, Payment.GLGUID.GLAmount})
         Assert.Equal(InvoiceStatuses.Cancelled, Payment.GLGUID.InvoiceStatus)
         Assert.EndsWith("Cancelled by user.", Invoice.GLHistory)
+        Assert.DoesNotContain("Approved.", Payment.GLGUID.GLHistory)
+        Assert.EndsWith("Payment removed as HealthPoint Claim (" & claim.TransactionID & ") Cancelled by user.", Payment.GLGUID.GLHistory)
 
         Dim again = HealthPoint.CancelClaim(MID, TID, Invoice)
         Assert.DoesNotContain("APPROVED", again)
@@ -128,6 +137,7 @@ Public Class TyroHealthPointTests
 
     <Fact>
     Public Sub TheReconciliationReportsHoldTheLodgedClaimAndItsPayment()
+        AddItem("600", 1400D)
         HealthPoint.SendClaim(MID, TID, "1")
         Dim claim = Invoice.HealthFundClaims.Single()
         Dim day = Today.ToString("yyyyMMdd")
@@ -137,15 +147,15 @@ Public Class TyroHealthPointTests
         Assert.Equal(CUInt(day), claims.claimsreconciliation.claimdate)
         Dim reported = claims.claim.Single()
         Assert.Equal(claim.TransactionDateTime.ToString("yyyy-MM-dd HH:mm:ss"), reported.transactiondatetime)
-        Assert.Equal(135.5D, reported.totalclaimamount)
-        Assert.Equal(CUInt(68), reported.privatehealthfundtotalbenefitamount)
-        Assert.Equal({1UI, 13550UI, 6775UI}, {claims.check.totalnumberclaims, claims.check.sumclaimamount, claims.check.sumbenefitamount})
+        Assert.Equal({1535.5D, 767.75D}, {reported.totalclaimamount, reported.privatehealthfundtotalbenefitamount})
+        Assert.Equal({1UI, 153550UI, 76775UI}, {claims.check.totalnumberclaims, claims.check.sumclaimamount, claims.check.sumbenefitamount})
 
         Dim payments = HealthPoint.GetPaymentsReconciliationReport(MID, TID, day)
         Dim payment = payments.payment.Single()
         Assert.Equal(CULng(claim.TransactionDateTime.ToString("yyyyMMddHHmmss")), payment.transactiondatetime)
-        Assert.Equal({6775US, 13550US}, {payment.paymentamount, payment.totalclaimamount})
-        Assert.Equal(6775US, payments.check.sumpaymentamount)
+        Assert.Equal({76775UI, 153550UI, 76775UI}, {payment.paymentamount, payment.totalclaimamount, payment.privatehealthfundtotalbenefitamount})
+        Assert.Equal({76775UI, 153550UI}, {payments.check.sumpaymentamount, payments.check.sumclaimamount})
+        Assert.Equal({"00", "082001", "12345678"}, {payment.privatehealthfundresponsecode, payment.bsb, payment.accountnumber})
 
         Assert.ThrowsAny(Of Exception)(Function() HealthPoint.GetClaimsReconciliationReport("", TID, day))
         Assert.ThrowsAny(Of Exception)(Function() HealthPoint.GetPaymentsReconciliationReport(MID, TID, "15/12/2026"))

@@ -36,7 +36,7 @@ Public Class TyroClaimDetails
     Private Sub btnLodgeClaim_Click(sender As Object, e As EventArgs) Handles btnLodgeClaim.Click
         ' The typed family number is stored on the client before validation, so ValidateFields
         ' checks it. It stays there even if validation then fails.
-        _healthPoint.Invoice.Client.HFPatientID = CStr(txtHFFamilyNo.EditValue).Trim
+        _healthPoint.Invoice.Client.HFPatientID = Trim(CStr(txtHFFamilyNo.EditValue))
         Dim err As String
         err = _healthPoint.ValidateFields(_healthPoint.Invoice)
         If String.IsNullOrEmpty(err) Then
@@ -56,7 +56,7 @@ Public Class TyroClaimDetails
             Else
                 ' CANCELLED and VOIDED results show no message, but the dialog still stays open.
                 If msg <> "CANCELLED" AndAlso msg <> "VOIDED" Then
-                    XtraMessageBox.Show(msg, "Fix the Error(s)", MessageBoxButtons.OKCancel, MessageBoxIcon.Error)
+                    XtraMessageBox.Show(msg, "Fix the Error(s)", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End If
                 Me.DialogResult = Windows.Forms.DialogResult.None
             End If
