@@ -320,12 +320,12 @@ Public Class TyroHealthPoint
 
                 ' The response is read back under this same root,
                 ' "healthpoint-claim-items/claim-item".
-                Dim lootLoot As XmlElement = xmlDoc.CreateElement("healthpoint-claim-items")
-                xmlDoc.AppendChild(lootLoot)
+                Dim root As XmlElement = xmlDoc.CreateElement("healthpoint-claim-items")
+                xmlDoc.AppendChild(root)
 
                 For Each invoiceItem As InvoicesItems In _invoice.InvoicesItems
                     Dim _xItem As XmlNode = xmlDoc.CreateElement("claim-item")
-                    lootLoot.AppendChild(_xItem)
+                    root.AppendChild(_xItem)
 
                     Dim _xAmount As XmlNode = xmlDoc.CreateElement("claim-amount")
                     ' The amount is in cents: 45.50 becomes 4550. CInt rounds halves to even.
@@ -356,7 +356,7 @@ Public Class TyroHealthPoint
                     Dim _xDescription As XmlNode = xmlDoc.CreateElement("description")
                     _xDescription.AppendChild(xmlDoc.CreateTextNode(Left(invoiceItem.InvoiceItemDescription, 32)))
                     _xItem.AppendChild(_xDescription)
-                    lootLoot.AppendChild(_xItem)
+                    root.AppendChild(_xItem)
                 Next
 
 
@@ -491,9 +491,9 @@ Public Class TyroHealthPoint
         End If
 
         ' The claim total is converted to cents for the cancel request, so 85.00 becomes 8500.
-        Dim _gold = CLng(claim.TotalClaimAmount * 100)
+        Dim amount = CLng(claim.TotalClaimAmount * 100)
 
-        transactionResult = AdapterHealthPoint.CancelMidTid(MID, TID, claim.ProviderID, claim.ServiceType, claim.ClaimItemCount, _gold, claim.TransactionID, claim.PayloadRequest)
+        transactionResult = AdapterHealthPoint.CancelMidTid(MID, TID, claim.ProviderID, claim.ServiceType, claim.ClaimItemCount, amount, claim.TransactionID, claim.PayloadRequest)
 
 
         Dim err As IError = transactionResult.GetError
