@@ -204,7 +204,7 @@ Public Class claimsreconciliationresponseClaim
         Set(value As Decimal)
             ' This is kept as Decimal so the fraction survives: 12345 is stored as 123.45. The
             ' getter returns the divided value, so assigning it back divides again.
-            Me.totalclaimamountField = System.Decimal.Divide(value, New Decimal(100))
+            Me.totalclaimamountField = value / 100
         End Set
     End Property
 
@@ -215,7 +215,7 @@ Public Class claimsreconciliationresponseClaim
         End Get
         Set(value As Decimal)
             ' Kept as Decimal like the claim amount, so 12345 is stored as 123.45.
-            Me.privatehealthfundtotalbenefitamountField = System.Decimal.Divide(value, New Decimal(100))
+            Me.privatehealthfundtotalbenefitamountField = value / 100
         End Set
     End Property
 

@@ -118,7 +118,7 @@ Public Class TyroHealthPoint
         Dim payloadRequest As String = HealthPointClaimPayloadRequest
         ' The amount is in cents, so 120.00 becomes 12000. The item count passed must equal the
         ' number of claim-item elements in payloadRequest.
-        Dim amount As Integer = CDec(_invoice.InvoiceGrandTotal * 100)
+        Dim amount As Integer = _invoice.InvoiceGrandTotal * 100
 
         transactionResult = AdapterHealthPoint.ClaimMidTid(MID, TID, _invoice.GetHealthFundProvider.ProviderNumber, serviceType, _invoice.InvoicesItems.Count, amount, payloadRequest)
         _claimResult = transactionResult
@@ -175,7 +175,7 @@ Public Class TyroHealthPoint
                     .TotalRebateAmount = If(healthPointTransaction.GetHealthpointTotalAmount.Length > 0, CDbl(healthPointTransaction.GetHealthpointTotalAmount) / 100, 0)
 
                     .TransactionDateTime = ConvertString(Of Date)(healthPointTransaction.GetHealthpointTransactionDateTime)
-                    If .TransactionDateTime = Nothing Or .TransactionDateTime = Nothing Then
+                    If .TransactionDateTime = Nothing Then
                         .TransactionDateTime = .SettlementDateTime
                     End If
 
@@ -299,12 +299,12 @@ Public Class TyroHealthPoint
                         value = value.Substring(0, 2) & "/" & value.Substring(2, 2) & "/" & value.Substring(4)
                     End If
 
-                    Return CType(CType(CType(DateTime.Parse(value), Object), Object), T)
+                    Return CType(CObj(DateTime.Parse(value)), T)
                 End If
             Catch ex As Exception
             End Try
         End If
-        Return CType(CType(CType(Nothing, Object), Object), T)
+        Return Nothing
     End Function
 
     Private ReadOnly Property HealthPointClaimPayloadRequest As String
@@ -410,8 +410,6 @@ Public Class TyroHealthPoint
 
     'Transaction completed.
     Private Sub TransactionCompleted(transaction As Domain.Transaction)
-        Dim result = transaction.Question
-
     End Sub
 
     Private Sub HealthPointPayloadResponse(transaction As Domain.ITransaction)
@@ -714,14 +712,11 @@ Public Class TyroHealthPoint
 
         Dim apptDate As Date = Nothing
 
-        Dim unitOfWork As Xpo.UnitOfWork = New Xpo.UnitOfWork(Xpo.XpoDefault.DataLayer)
-
         For Each ii As InvoicesItems In _invoice.InvoicesItems
             If ii.Appointment IsNot Nothing Then
                 apptDate = ii.Appointment.AppointmentDate
             End If
         Next
-        unitOfWork.Dispose()
 
         If apptDate = Nothing Then apptDate = _invoice.GLTransactionDateTime
 

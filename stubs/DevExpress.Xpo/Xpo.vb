@@ -47,7 +47,6 @@ Namespace DevExpress.Xpo
 
     Public Class UnitOfWork
         Inherits Session
-        Implements IDisposable
 
         Private ReadOnly _created As New List(Of Object)
 
@@ -62,11 +61,6 @@ Namespace DevExpress.Xpo
         ''' <summary>Stores what was created in this unit of work and not yet stored.</summary>
         Public Sub CommitChanges()
             _created.ForEach(AddressOf Store)
-            _created.Clear()
-        End Sub
-
-        ''' <summary>Drops what was created in this unit of work and not committed.</summary>
-        Public Sub Dispose() Implements IDisposable.Dispose
             _created.Clear()
         End Sub
     End Class
